@@ -796,6 +796,7 @@ Public Class Glowna
         If (result = DialogResult.OK) Then
             Lista.Items.Clear()
             CheckFolder(OpenFolder_.SelectedPath)
+            czy_path = False
             If Lista.Items.Count > 0 Then
                 Button2.Enabled = True
             Else
