@@ -30,8 +30,12 @@ Friend Module Ui
     ''' <summary>
     ''' Starts the program's main window through My.MyApplication.OnCreateMainForm and shows it, so
     ''' that Form1_Load runs. home holds the config folder; a new one is made when none is given.
+    ''' A window that a failed test left open is closed first, so that a new one is made.
     ''' </summary>
     Function Start(Optional home As String = Nothing) As Glowna
+        For Each open In Application.OpenForms.OfType(Of Glowna).ToArray()
+            open.Close()
+        Next
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", If(home, NewFolder()))
         Dim app As New SnsHdrLiteBatch.My.MyApplication()
         GetType(SnsHdrLiteBatch.My.MyApplication).GetMethod("OnCreateMainForm", Hidden).Invoke(app, Nothing)
