@@ -118,7 +118,7 @@ Public Class Glowna
                 s = exe.Substring(1, exe.Length - 2)
                 Dim S_ver As FileVersionInfo = FileVersionInfo.GetVersionInfo(s)
                 ToolTip1.SetToolTip(Button4, s)
-                ToolStripStatusLabel1.Text = "SNS-HDR v. " & S_ver.FileVersion
+                snshdr_l.Text = "SNS-HDR v. " & S_ver.FileVersion
                 path = Environment.GetFolderPath(Environment.SpecialFolder.MyPictures)
                 Button1.Enabled = True
                 Lista.AllowDrop = True
@@ -555,7 +555,10 @@ Public Class Glowna
             postep.Value = count
             prog.Text = CStr(count) & "/" & CStr(ile_razy)
             ' Wait = True blocks the UI thread until SNS-HDR exits, so sets run strictly one after
-            ' another.
+            ' another, and the status bar is painted here or not before the end: the first paint
+            ' sizes the k/n label to its new text, the second draws it.
+            StatusStrip1.Refresh()
+            StatusStrip1.Refresh()
             Shell(sw_s, AppWinStyle.NormalNoFocus, True)
         Next
         postep.Value = 0
