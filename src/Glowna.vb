@@ -42,16 +42,14 @@ Public Class Glowna
     End Function
 
     ''' <summary>
-    ''' Left-pads amt with zeros to the digit count of dl. Example: Foo(3, 12) gives "03" and Foo(7,
-    ''' 150) gives "007". If amt has more digits than dl, it is returned unchanged.
+    ''' Left-pads amt with zeros to the digit count of dl. Example: ZeroPad(3, 12) gives "03" and
+    ''' ZeroPad(7, 150) gives "007". If amt has more digits than dl, it is returned unchanged.
     ''' </summary>
-    Private Function Foo(ByVal amt As Integer, ByVal dl As Integer) As String
+    Private Function ZeroPad(ByVal amt As Integer, ByVal dl As Integer) As String
         Dim s As String
-        Dim d_a As String
         s = amt.ToString()
-        d_a = dl.ToString()
         Dim ds As Integer
-        ds = d_a.Length
+        ds = dl.ToString().Length
 
         If s.Length > ds Then
             Return s
@@ -512,7 +510,7 @@ Public Class Glowna
                 ' count 0 is the preview and adds no suffix. For a run, the set number is padded
                 ' to the width of ile_razy, so with name "trip", set 3 of 12 gives -o "trip_03".
                 If count > 0 Then
-                    s = s & "_" & Foo(count, ile_razy)
+                    s = s & "_" & ZeroPad(count, ile_razy)
                 End If
                 s = s & """"
             End If

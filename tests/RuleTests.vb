@@ -2,9 +2,9 @@
 Public Class RuleTests
 
     <Fact>
-    Public Sub Foo_PadsToTheWidthOfTheSetCount()
+    Public Sub ZeroPad_PadsToTheWidthOfTheSetCount()
         Dim f = Start()
-        Assert.Equal({"03", "007", "10", "123"}, {Calls(f, "Foo", 3, 12), Calls(f, "Foo", 7, 150), Calls(f, "Foo", 10, 10), Calls(f, "Foo", 123, 5)})
+        Assert.Equal({"03", "007", "10", "123"}, {Calls(f, "ZeroPad", 3, 12), Calls(f, "ZeroPad", 7, 150), Calls(f, "ZeroPad", 10, 10), Calls(f, "ZeroPad", 123, 5)})
         f.Close()
     End Sub
 
