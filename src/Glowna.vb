@@ -73,7 +73,7 @@ Public Class Glowna
 
     Private Sub check_run()
         ' And does not short-circuit, so exe.Length is read even with an empty list. exe must
-        ' never be Nothing, which is why Form1_Load sets it to "" first.
+        ' never be Nothing, which is why Glowna_Load sets it to "" first.
         If Lista.Items.Count > 0 And exe.Length > 0 Then
             Button2.Enabled = True
         Else
@@ -106,7 +106,7 @@ Public Class Glowna
         Dim reader As XmlReader
         Dim s As String
         ' With no config file, only the executable next to the application is looked for. The
-        ' method then exits, so every other control keeps the defaults from Form1_Load.
+        ' method then exits, so every other control keeps the defaults from Glowna_Load.
         If System.IO.File.Exists(conf) Then
             reader = XmlReader.Create(conf, New XmlReaderSettings())
         Else
@@ -244,7 +244,7 @@ Public Class Glowna
         dd.Checked = tob(CStr(companyView(0).Item("DD")))
         pm.Checked = tob(CStr(companyView(0).Item("PM")))
         srgb.Checked = tob(CStr(companyView(0).Item("SRGB")))
-        ' Unknown FILE values leave Out at the "JPEG" set in Form1_Load.
+        ' Unknown FILE values leave Out at the "JPEG" set in Glowna_Load.
         Select Case companyView(0).Item("FILE")
             Case "JPEG" : Out.Text = "JPEG"
             Case "TIFF8" : Out.Text = "TIFF 8bit"
@@ -730,7 +730,7 @@ Public Class Glowna
         save()
     End Sub
 
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub Glowna_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' Set before anything reads exe.Length, including check_run and read_settings.
         exe = ""
         sw(0, True)
@@ -812,7 +812,7 @@ Public Class Glowna
         Me.Close()
     End Sub
 
-    Private Sub TrackBar1_Scroll(sender As Object, e As EventArgs) Handles Noise.Scroll
+    Private Sub Noise_Scroll(sender As Object, e As EventArgs) Handles Noise.Scroll
         NoiseV.Text = CStr(Noise.Value)
     End Sub
 
@@ -820,7 +820,7 @@ Public Class Glowna
     ''' Also fires when read_settings sets the value, which keeps the label and preview in sync with
     ''' loaded settings.
     ''' </summary>
-    Private Sub TrackBar1_ValueChanged(sender As Object, e As EventArgs) Handles Noise.ValueChanged
+    Private Sub Noise_ValueChanged(sender As Object, e As EventArgs) Handles Noise.ValueChanged
         NoiseV.Text = CStr(Noise.Value)
         sw(0, True)
     End Sub

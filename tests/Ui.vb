@@ -29,7 +29,7 @@ Friend Module Ui
 
     ''' <summary>
     ''' Starts the program's main window through My.MyApplication.OnCreateMainForm and shows it, so
-    ''' that Form1_Load runs. home holds the config folder; a new one is made when none is given.
+    ''' that Glowna_Load runs. home holds the config folder; a new one is made when none is given.
     ''' A window that a failed test left open is closed first, so that a new one is made.
     ''' </summary>
     Function Start(Optional home As String = Nothing) As Glowna
