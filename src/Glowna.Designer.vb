@@ -47,7 +47,7 @@ Partial Class Glowna
         Me.il_files = New System.Windows.Forms.NumericUpDown()
         Me.Count_sets = New System.Windows.Forms.Label()
         Me.il_setow = New System.Windows.Forms.TextBox()
-        Me.Label6 = New System.Windows.Forms.TextBox()
+        Me.tb_cmd = New System.Windows.Forms.TextBox()
         Me.OpenHDR = New System.Windows.Forms.OpenFileDialog()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel()
@@ -307,16 +307,16 @@ Partial Class Glowna
         Me.il_setow.TabIndex = 5
         Me.il_setow.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'Label6
+        'tb_cmd
         '
-        Me.Label6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label6.Location = New System.Drawing.Point(6, 442)
-        Me.Label6.Margin = New System.Windows.Forms.Padding(3, 1, 3, 1)
-        Me.Label6.Name = "Label6"
-        Me.Label6.ReadOnly = True
-        Me.Label6.Size = New System.Drawing.Size(378, 20)
-        Me.Label6.TabIndex = 33
-        Me.Label6.TabStop = False
+        Me.tb_cmd.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.tb_cmd.Location = New System.Drawing.Point(6, 442)
+        Me.tb_cmd.Margin = New System.Windows.Forms.Padding(3, 1, 3, 1)
+        Me.tb_cmd.Name = "tb_cmd"
+        Me.tb_cmd.ReadOnly = True
+        Me.tb_cmd.Size = New System.Drawing.Size(378, 20)
+        Me.tb_cmd.TabIndex = 33
+        Me.tb_cmd.TabStop = False
         '
         'OpenHDR
         '
@@ -542,7 +542,7 @@ Partial Class Glowna
         Me.Controls.Add(Me.Noise)
         Me.Controls.Add(Me.OpenFolder)
         Me.Controls.Add(Me.StatusStrip1)
-        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.tb_cmd)
         Me.Controls.Add(Me.il_setow)
         Me.Controls.Add(Me.Count_sets)
         Me.Controls.Add(Me.il_files)
@@ -603,7 +603,7 @@ Partial Class Glowna
     Friend WithEvents il_files As System.Windows.Forms.NumericUpDown
     Friend WithEvents Count_sets As System.Windows.Forms.Label
     Friend WithEvents il_setow As System.Windows.Forms.TextBox
-    Friend WithEvents Label6 As System.Windows.Forms.TextBox
+    Friend WithEvents tb_cmd As System.Windows.Forms.TextBox
     Friend WithEvents OpenHDR As System.Windows.Forms.OpenFileDialog
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel

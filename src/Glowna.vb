@@ -517,7 +517,7 @@ Public Class Glowna
         End If
         ' show = False during processing so the preview line keeps the plain option list.
         If show = True Then
-            Label6.Text = "SNS-HDR.exe " & s.Trim
+            tb_cmd.Text = "SNS-HDR.exe " & s.Trim
         End If
         Return s
     End Function

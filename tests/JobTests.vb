@@ -13,7 +13,7 @@ Public Class JobTests
         Assert.True(f.RadioButton1.Checked)
         Assert.Equal(0, f.Noise.Value)
         Assert.True(f.o_default.Checked)
-        Assert.Equal("SNS-HDR.exe -da -natural", f.Label6.Text)
+        Assert.Equal("SNS-HDR.exe -da -natural", f.tb_cmd.Text)
         f.Close()
     End Sub
 
@@ -99,7 +99,7 @@ Public Class JobTests
         f.Noise.Value = 4
         f.o_user.Checked = True
         f.tb_fn.Text = " trip "
-        Assert.Equal("SNS-HDR.exe -dd -pm -srgb -tiff16 -x3 -night -n4 -o ""trip""", f.Label6.Text)
+        Assert.Equal("SNS-HDR.exe -dd -pm -srgb -tiff16 -x3 -night -n4 -o ""trip""", f.tb_cmd.Text)
         f.Close()
     End Sub
 
@@ -150,7 +150,7 @@ Public Class JobTests
         f.Noise.Value = 5
         f.o_user.Checked = True
         f.tb_fn.Text = "trip"
-        Dim preview = f.Label6.Text
+        Dim preview = f.tb_cmd.Text
         f.Close()
         f = Start(home)
         Assert.Equal("SNS-HDR v. 1.0.0.0", f.snshdr_l.Text)
@@ -161,7 +161,7 @@ Public Class JobTests
         Assert.Equal(5, f.Noise.Value)
         Assert.True(f.o_user.Checked)
         Assert.Equal("trip", f.tb_fn.Text)
-        Assert.Equal(preview, f.Label6.Text)
+        Assert.Equal(preview, f.tb_cmd.Text)
         Assert.Equal(d, Field(f, "path"))
         f.Close()
     End Sub

@@ -61,22 +61,22 @@ Public Class RuleTests
         f.da.Checked = True
         f.Presets.Text = "Default"
         f.o_user.Checked = True
-        Assert.Equal("SNS-HDR.exe ", f.Label6.Text)
+        Assert.Equal("SNS-HDR.exe ", f.tb_cmd.Text)
         f.da.Checked = False
         f.dd.Checked = False
-        Assert.Equal("SNS-HDR.exe -da -dd", f.Label6.Text)
+        Assert.Equal("SNS-HDR.exe -da -dd", f.tb_cmd.Text)
         f.dd.Checked = True
         f.da.Checked = True
         For Each pair In {"Dramatic -dramatic", "Interior -interior", "LDR -ldr", "Neutral -neutral", "Soft -soft"}
             f.Presets.Text = pair.Split(" "c)(0)
-            Assert.Equal("SNS-HDR.exe " & pair.Split(" "c)(1), f.Label6.Text)
+            Assert.Equal("SNS-HDR.exe " & pair.Split(" "c)(1), f.tb_cmd.Text)
         Next
         f.Presets.Text = "Default"
         f.Out.Text = "TIFF 8bit"
         f.RadioButton2.Checked = True
-        Assert.Equal("SNS-HDR.exe -tiff8 -x2", f.Label6.Text)
+        Assert.Equal("SNS-HDR.exe -tiff8 -x2", f.tb_cmd.Text)
         f.RadioButton4.Checked = True
-        Assert.Equal("SNS-HDR.exe -tiff8 -x4", f.Label6.Text)
+        Assert.Equal("SNS-HDR.exe -tiff8 -x4", f.tb_cmd.Text)
         f.Close()
     End Sub
 
@@ -95,7 +95,7 @@ Public Class RuleTests
         Assert.Equal(0, f.Noise.Value)
         Assert.True(f.o_default.Checked)
         Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.MyPictures), Field(f, "path"))
-        Assert.Equal("SNS-HDR.exe -da -x4 -natural", f.Label6.Text)
+        Assert.Equal("SNS-HDR.exe -da -x4 -natural", f.tb_cmd.Text)
         f.Close()
     End Sub
 End Class
