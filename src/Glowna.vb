@@ -131,7 +131,7 @@ Public Class Glowna
         ' Tables(0), with one column per element and a single row 0.
         Dim xmld As DataSet = New DataSet()
         xmld.ReadXml(reader)
-        Dim companyView As New DataView(xmld.Tables(0))
+        Dim configView As New DataView(xmld.Tables(0))
         Dim i As Integer
 
         ' PATH is used only when that folder still exists; otherwise My Pictures is used. If there
@@ -139,9 +139,9 @@ Public Class Glowna
         For i = 0 To xmld.Tables(0).Columns.Count - 1
             s = xmld.Tables(0).Columns(i).ColumnName
             If s = "PATH" Then
-                Dim fe = FolderExists(CStr(companyView(0).Item("PATH")))
+                Dim fe = FolderExists(CStr(configView(0).Item("PATH")))
                 If (fe = True) Then
-                    path = CStr(companyView(0).Item("PATH"))
+                    path = CStr(configView(0).Item("PATH"))
                 Else
                     path = Environment.GetFolderPath(Environment.SpecialFolder.MyPictures)
                 End If
@@ -154,7 +154,7 @@ Public Class Glowna
         For i = 0 To xmld.Tables(0).Columns.Count - 1
             s = xmld.Tables(0).Columns(i).ColumnName
             If s = "NR" Then
-                nr = CByte(companyView(0).Item("NR"))
+                nr = CByte(configView(0).Item("NR"))
                 Noise.Value = CInt(nr)
                 Exit For
             End If
@@ -166,11 +166,11 @@ Public Class Glowna
 
         ' A stored EXE is used only if the file still exists. Otherwise this falls back to
         ' SNS-HDR.exe in the startup folder, and then to no executable ("---").
-        s = companyView(0).Item("EXE").ToString
+        s = configView(0).Item("EXE").ToString
         If s.Length > 0 Then
             s = s.Substring(1, s.Length - 2)
             If System.IO.File.Exists(s) Then
-                exe = CStr(companyView(0).Item("EXE"))
+                exe = CStr(configView(0).Item("EXE"))
                 ToolTip1.SetToolTip(Button4, exe)
                 Button1.Enabled = True
                 Lista.AllowDrop = True
@@ -199,7 +199,7 @@ Public Class Glowna
         For i = 0 To xmld.Tables(0).Columns.Count - 1
             s = xmld.Tables(0).Columns(i).ColumnName
             If (s = "FN") Then
-                If (tob(CStr(companyView(0).Item("FN"))) = True) Then
+                If (tob(CStr(configView(0).Item("FN"))) = True) Then
                     o_default.Checked = True
                     znaleziono = True
                 Else
@@ -216,12 +216,12 @@ Public Class Glowna
         For i = 0 To xmld.Tables(0).Columns.Count - 1
             s = xmld.Tables(0).Columns(i).ColumnName
             If (s = "FNPATH") Then
-                s = companyView(0).Item("FNPATH").ToString
+                s = configView(0).Item("FNPATH").ToString
                 If s.Length > 0 Then
                     ' FNPATH is saved in quotes, so they are stripped for the text box, while
                     ' fn_str keeps the quoted form.
                     s = s.Substring(1, s.Length - 2)
-                    fn_str = CStr(companyView(0).Item("FNPATH"))
+                    fn_str = CStr(configView(0).Item("FNPATH"))
                     tb_fn.Text = s
                     znaleziono = True
                 Else
@@ -240,23 +240,23 @@ Public Class Glowna
             o_default.Checked = True
         End If
 
-        da.Checked = tob(CStr(companyView(0).Item("DA")))
-        dd.Checked = tob(CStr(companyView(0).Item("DD")))
-        pm.Checked = tob(CStr(companyView(0).Item("PM")))
-        srgb.Checked = tob(CStr(companyView(0).Item("SRGB")))
+        da.Checked = tob(CStr(configView(0).Item("DA")))
+        dd.Checked = tob(CStr(configView(0).Item("DD")))
+        pm.Checked = tob(CStr(configView(0).Item("PM")))
+        srgb.Checked = tob(CStr(configView(0).Item("SRGB")))
         ' Unknown FILE values leave Out at the "JPEG" set in Glowna_Load.
-        Select Case companyView(0).Item("FILE")
+        Select Case configView(0).Item("FILE")
             Case "JPEG" : Out.Text = "JPEG"
             Case "TIFF8" : Out.Text = "TIFF 8bit"
             Case "TIFF16" : Out.Text = "TIFF 16bit"
         End Select
 
         ' SIZE is clamped to the range 1 to 4 to match the four size radio buttons.
-        s = CStr(companyView(0).Item("SIZE"))
+        s = CStr(configView(0).Item("SIZE"))
         If CDbl(s) < 1 Then
             s = CStr(1)
         End If
-        If companyView(0).Item("SIZE") > 4 Then
+        If configView(0).Item("SIZE") > 4 Then
             s = CStr(4)
         End If
         Select Case s
@@ -266,8 +266,8 @@ Public Class Glowna
             Case CStr(4) : RadioButton4.Checked = True
         End Select
 
-        Presets.Text = CStr(companyView(0).Item("PSET"))
-        Select Case companyView(0).Item("LANG")
+        Presets.Text = CStr(configView(0).Item("PSET"))
+        Select Case configView(0).Item("LANG")
             Case "PL" : Lang.Text = "Polski"
             Case "EN" : Lang.Text = "English"
         End Select
@@ -593,68 +593,68 @@ Public Class Glowna
     End Sub
 
     Private Sub save()
-        Dim a, l, p_s As String
+        Dim file_s, lang_s, pset_s As String
 
-        Dim nr As String = ""
-        l = ""
-        a = ""
-        p_s = ""
+        Dim size_s As String = ""
+        lang_s = ""
+        file_s = ""
+        pset_s = ""
 
         If Lang.Text = "English" Then
-            l = "EN"
+            lang_s = "EN"
         Else
-            l = "PL"
+            lang_s = "PL"
         End If
 
         If Out.Text = "JPEG" Then
-            a = "JPEG"
+            file_s = "JPEG"
         End If
         If Out.Text = "TIFF 8bit" Then
-            a = "TIFF8"
+            file_s = "TIFF8"
         End If
         If Out.Text = "TIFF 16bit" Then
-            a = "TIFF16"
+            file_s = "TIFF16"
         End If
 
         If Presets.Text = "Default" Then
-            p_s = "DEFAULT"
+            pset_s = "DEFAULT"
         End If
         If Presets.Text = "Dramatic" Then
-            p_s = "DRAMATIC"
+            pset_s = "DRAMATIC"
         End If
         If Presets.Text = "Interior" Then
-            p_s = "INTERIOR"
+            pset_s = "INTERIOR"
         End If
         If Presets.Text = "LDR" Then
-            p_s = "LDR"
+            pset_s = "LDR"
         End If
         If Presets.Text = "Natural" Then
-            p_s = "NATURAL"
+            pset_s = "NATURAL"
         End If
         If Presets.Text = "Neutral" Then
-            p_s = "NEUTRAL"
+            pset_s = "NEUTRAL"
         End If
         If Presets.Text = "Night" Then
-            p_s = "NIGHT"
+            pset_s = "NIGHT"
         End If
         If Presets.Text = "Soft" Then
-            p_s = "SOFT"
+            pset_s = "SOFT"
         End If
         If RadioButton1.Checked Then
-            nr = "1"
+            size_s = "1"
         End If
         If RadioButton2.Checked Then
-            nr = "2"
+            size_s = "2"
         End If
         If RadioButton3.Checked Then
-            nr = "3"
+            size_s = "3"
         End If
         If RadioButton4.Checked Then
-            nr = "4"
+            size_s = "4"
         End If
 
         ' fname is wrapped in quotes here, and read_settings strips them again from FNPATH.
-        save_settings(exe, l, da.Checked, dd.Checked, pm.Checked, srgb.Checked, a, CByte(nr), p_s, path, """" & tb_fn.Text.Trim & """", o_default.Checked, fn_str)
+        save_settings(exe, lang_s, da.Checked, dd.Checked, pm.Checked, srgb.Checked, file_s, CByte(size_s), pset_s, path, """" & tb_fn.Text.Trim & """", o_default.Checked, fn_str)
     End Sub
 
     ''' <summary>
