@@ -110,13 +110,12 @@ Public Class Glowna
         If System.IO.File.Exists(conf) Then
             reader = XmlReader.Create(conf, New XmlReaderSettings())
         Else
-            If System.IO.File.Exists(Application.StartupPath.ToString & "\SNS-HDR.exe") Then
-                ToolTip1.SetToolTip(Button4, Application.StartupPath.ToString & "\SNS-HDR.exe")
-                exe = """" & Application.StartupPath.ToString & "\SNS-HDR.exe" & """"
+            If System.IO.File.Exists(Application.StartupPath & "\SNS-HDR.exe") Then
+                ToolTip1.SetToolTip(Button4, Application.StartupPath & "\SNS-HDR.exe")
+                exe = """" & Application.StartupPath & "\SNS-HDR.exe" & """"
                 s = exe.Substring(1, exe.Length - 2)
-                Dim S_ver As FileVersionInfo = FileVersionInfo.GetVersionInfo(s)
                 ToolTip1.SetToolTip(Button4, s)
-                snshdr_l.Text = "SNS-HDR v. " & S_ver.FileVersion
+                snshdr_l.Text = "SNS-HDR v. " & FileVersionInfo.GetVersionInfo(s).FileVersion
                 path = Environment.GetFolderPath(Environment.SpecialFolder.MyPictures)
                 Button1.Enabled = True
                 Lista.AllowDrop = True
@@ -155,13 +154,13 @@ Public Class Glowna
             s = xmld.Tables(0).Columns(i).ColumnName
             If s = "NR" Then
                 nr = CByte(configView(0).Item("NR"))
-                Noise.Value = CInt(nr)
+                Noise.Value = nr
                 Exit For
             End If
         Next
         If s <> "NR" Then
             nr = 0
-            Noise.Value = CInt(nr)
+            Noise.Value = nr
         End If
 
         ' A stored EXE is used only if the file still exists. Otherwise this falls back to
@@ -175,9 +174,9 @@ Public Class Glowna
                 Button1.Enabled = True
                 Lista.AllowDrop = True
             Else
-                If System.IO.File.Exists(Application.StartupPath.ToString & "\SNS-HDR.exe") Then
-                    ToolTip1.SetToolTip(Button4, Application.StartupPath.ToString & "\SNS-HDR.exe")
-                    exe = """" & Application.StartupPath.ToString & "\SNS-HDR.exe" & """"
+                If System.IO.File.Exists(Application.StartupPath & "\SNS-HDR.exe") Then
+                    ToolTip1.SetToolTip(Button4, Application.StartupPath & "\SNS-HDR.exe")
+                    exe = """" & Application.StartupPath & "\SNS-HDR.exe" & """"
                     Button1.Enabled = True
                     Lista.AllowDrop = True
                 Else
@@ -185,9 +184,9 @@ Public Class Glowna
                 End If
             End If
         Else
-            If System.IO.File.Exists(Application.StartupPath.ToString & "\SNS-HDR.exe") Then
-                ToolTip1.SetToolTip(Button4, Application.StartupPath.ToString & "\SNS-HDR.exe")
-                exe = """" & Application.StartupPath.ToString & "\SNS-HDR.exe" & """"
+            If System.IO.File.Exists(Application.StartupPath & "\SNS-HDR.exe") Then
+                ToolTip1.SetToolTip(Button4, Application.StartupPath & "\SNS-HDR.exe")
+                exe = """" & Application.StartupPath & "\SNS-HDR.exe" & """"
                 Button1.Enabled = True
                 Lista.AllowDrop = True
             Else
@@ -254,16 +253,16 @@ Public Class Glowna
         ' SIZE is clamped to the range 1 to 4 to match the four size radio buttons.
         s = CStr(configView(0).Item("SIZE"))
         If CDbl(s) < 1 Then
-            s = CStr(1)
+            s = "1"
         End If
         If configView(0).Item("SIZE") > 4 Then
-            s = CStr(4)
+            s = "4"
         End If
         Select Case s
-            Case CStr(1) : RadioButton1.Checked = True
-            Case CStr(2) : RadioButton2.Checked = True
-            Case CStr(3) : RadioButton3.Checked = True
-            Case CStr(4) : RadioButton4.Checked = True
+            Case "1" : RadioButton1.Checked = True
+            Case "2" : RadioButton2.Checked = True
+            Case "3" : RadioButton3.Checked = True
+            Case "4" : RadioButton4.Checked = True
         End Select
 
         Presets.Text = CStr(configView(0).Item("PSET"))
@@ -273,9 +272,8 @@ Public Class Glowna
         End Select
         If exe.Length > 0 Then
             s = exe.Substring(1, exe.Length - 2)
-            Dim M_ver As FileVersionInfo = FileVersionInfo.GetVersionInfo(s)
             ToolTip1.SetToolTip(Button4, s)
-            snshdr_l.Text = "SNS-HDR v. " & M_ver.FileVersion
+            snshdr_l.Text = "SNS-HDR v. " & FileVersionInfo.GetVersionInfo(s).FileVersion
         End If
         reader.Close()
     End Sub
@@ -286,7 +284,6 @@ Public Class Glowna
     ''' number is the current count plus 1.
     ''' </summary>
     Public Sub Add_List(ByVal FilePath)
-        Dim a As Integer = 1
         Dim itemm As ListViewItem = New ListViewItem((Lista.Items.Count + 1).ToString)
         Dim ext As String
         ext = GetFileName(FilePath).ToLower
@@ -524,7 +521,7 @@ Public Class Glowna
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim count As Integer = 0
-        Dim sw_s As String = sw(count, False)
+        Dim sw_s As String
         Dim il_sets As Integer
         Dim i As Integer
         il_sets = CInt(il_files.Value)
@@ -548,7 +545,7 @@ Public Class Glowna
             Else
                 ' No space is added before sw_s because sw always starts with one when it is not
                 ' empty.
-                sw_s = """" & Application.StartupPath.ToString & "\SNS-HDR.exe""" & sw_s & " " & nazwy
+                sw_s = """" & Application.StartupPath & "\SNS-HDR.exe""" & sw_s & " " & nazwy
             End If
             postep.Value = count
             prog.Text = CStr(count) & "/" & CStr(ile_razy)
@@ -583,9 +580,8 @@ Public Class Glowna
         If exe.Length > 0 Then
             Dim s As String
             s = exe.Substring(1, exe.Length - 2)
-            Dim M_ver As FileVersionInfo = FileVersionInfo.GetVersionInfo(s)
             ToolTip1.SetToolTip(Button4, s)
-            snshdr_l.Text = "SNS-HDR v. " & M_ver.FileVersion
+            snshdr_l.Text = "SNS-HDR v. " & FileVersionInfo.GetVersionInfo(s).FileVersion
         End If
         Button1.Enabled = True
         Lista.AllowDrop = True
